@@ -1,0 +1,55 @@
+Partial Class ebookreader
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TxtAreMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FontToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents planeLabel As System.Windows.Forms.Label
+    Friend WithEvents ItlicLabel As System.Windows.Forms.Label
+    Friend WithEvents BoldLabel As System.Windows.Forms.Label
+    Friend WithEvents fnttPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents UdrlineLabel As System.Windows.Forms.Label
+    Friend WithEvents bldToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents italcToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents planeToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents undrlneToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents fntToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents txtclrToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents BackcolrToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CpyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PstToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SlctAlmowseMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CtMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CpyMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PsteMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SlctAlMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UndoMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CntctusMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents ImprtPDFMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SvRtfMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Twekmane As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TwekndxComboBox As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ImprtEbksMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Cnvrtwavmp3MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents redlineTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents rdevrythnCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents lncntTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents filnumTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents cntTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents nmonlyTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents wavVwMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents spekeslctdCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents SpkSlctdToFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents japnseTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents dfltviocMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mp3sowndsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BuyNowMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
