@@ -40,7 +40,7 @@ Partial Public Class ebookreader
 
             End If
             Dim MyClsId As New Guid("96749377-3391-11D2-9EE3-00C04F797396")
-            Dim MySpeech As SpeechLib.SpVoice = Activator.CreateInstance(Type.GetTypeFromCLSID(MyClsId))
+            Dim MySpeech As SpeechLib.SpVoice = CreateObject("SAPI.SpVoice")
             For Each voiVoice As SpeechLib.SpObjectToken In MySpeech.GetVoices("", "")
                 Dim voiceString As String = voiVoice.GetDescription(0).ToString
                 Dim voiceStringTwo As String = VoicesComboBox.SelectedItem.ToString
@@ -103,6 +103,12 @@ Partial Public Class ebookreader
             regKey.Close()
         End If
     End Sub
+    Sub savVoic()
+        Dim regKey As Microsoft.Win32.RegistryKey
+        regKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\\Master Ebook Editor\\Voice")
+        regKey.SetValue("Selection", VoicesComboBox.SelectedIndex)
+        regKey.Close()
+    End Sub
 
     Public Sub populateTwekbox()
         Dim ndx As Integer = 1
@@ -141,7 +147,7 @@ Partial Public Class ebookreader
 
     Sub lodevoices()
         Dim MyClsId As New Guid("96749377-3391-11D2-9EE3-00C04F797396")
-        Dim MySpeech As SpeechLib.SpVoice = Activator.CreateInstance(Type.GetTypeFromCLSID(MyClsId))
+        Dim MySpeech As SpeechLib.SpVoice = CreateObject("SAPI.SpVoice")
         For Each voiVoice As SpeechLib.SpObjectToken In MySpeech.GetVoices("", "")
             ' Voices whose description contains Sample, Mike or Mary are left out of the list.
             If voiVoice.GetDescription(0).ToString.Contains("Sample".ToString) Then
