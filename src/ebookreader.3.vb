@@ -32,6 +32,10 @@ Partial Public Class ebookreader
 
     Sub nwfrmlaunch()
     End Sub
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        readall()
+    End Sub
+
     Sub readall()
 
         If bookTextBox.Text <> "" Then
@@ -145,6 +149,10 @@ Partial Public Class ebookreader
             Exit Sub
         End If
     End Sub
+    Private Sub lodeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lodeButton.Click
+        lodetxt()
+    End Sub
+
     Sub lodetxt()
 
         If (booklocTextBox.Text = "") Then   'No text file given
@@ -161,8 +169,12 @@ Partial Public Class ebookreader
                 Exit Sub
             End If
 
-            ' Open bookfile and get contents into bookTextBox 
-            bookTextBox.LoadFile(booklocTextBox.Text.ToString())
+            ' Open bookfile and get contents into bookTextBox: a .txt as plain text, others as rich text
+            If Path.GetExtension(booklocTextBox.Text).ToLower = ".txt" Then
+                bookTextBox.LoadFile(booklocTextBox.Text.ToString(), RichTextBoxStreamType.PlainText)
+            Else
+                bookTextBox.LoadFile(booklocTextBox.Text.ToString())
+            End If
 
         End If
     End Sub

@@ -593,6 +593,20 @@ Partial Public Class ebookreader
 
     End Sub
 
+    Private Sub BuyNowMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuyNowMenuItem.Click
+
+        Dim myProcess As Process = New Process()
+        myProcess.StartInfo.FileName = "http://www.software-vendor.example/ClipReader.html"
+        myProcess.Start()
+
+    End Sub
+
+    Private Sub SpeakSelectedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeakSelectedToolStripMenuItem.Click
+
+        voicebox.Text = bookTextBox.SelectedText
+
+    End Sub
+
     Private Sub Cnvrtwavmp3MenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cnvrtwavmp3MenuItem.Click
 
 
@@ -636,7 +650,7 @@ Partial Public Class ebookreader
 
     End Sub
 
-    Private Sub Mp3vwMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Mp3vwMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mp3sowndsMenuItem.Click
 
         Dim Fd As New OpenFileDialog()
 
