@@ -1,0 +1,72 @@
+Public Class WindowTests
+
+    <Fact>
+    Public Sub StartAsksToBuyAndFillsTheMenus()
+        Answers.Enqueue(DialogResult.Yes)
+        Run(Sub(window)
+                Assert.StartsWith("This is only a demo", Shown(0))
+                Assert.True(Called("ran http://www.software-vendor.example/ClipReader.html"))
+                Assert.Equal("Please install Windows Media Player to continue", Shown(1))
+                Dim voices = window.VoicesComboBox.Items.Cast(Of String)()
+                Assert.Contains("English (America)", voices)
+                Assert.DoesNotContain(voices, Function(v) v.Contains("Sample") Or v.Contains("Mike") Or v.Contains("Mary"))
+                Assert.Equal(-1, window.VoicesComboBox.SelectedIndex)
+                Assert.Equal(2000, window.PgStrtComboBox.Items.Count)
+                Assert.Equal("2000", window.PgeStpComboBox.Items(1999))
+                Assert.Equal("End", window.PgeStpComboBox.Items(2000))
+                Assert.Equal(500, window.TwekndxComboBox.Items.Count)
+                Assert.Equal("100", window.TwekndxComboBox.SelectedItem)
+                Assert.Equal(5, CType(window.Controls("TrackBar1"), TrackBar).Value)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DefaultVoiceIsStoredAndChosenAtTheNextStart()
+        Run(Sub(window)
+                window.dfltviocMenuItem.PerformClick()
+                Assert.Equal("You must select a voice first!", Shown.Last)
+                window.VoicesComboBox.SelectedIndex = 7
+                Answers.Enqueue(DialogResult.Yes)
+                window.dfltviocMenuItem.PerformClick()
+                Assert.Equal("Make current voice the default voice?", Shown.Last)
+                Dim again As New ebookreader()
+                again.Show()
+                Assert.Equal(7, again.VoicesComboBox.SelectedIndex)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsProductVersionAndCopyright()
+        Run(Sub(window)
+                window.AboutToolStripMenuItem.PerformClick()
+                Dim about = Application.OpenForms.OfType(Of AboutBox1).Single()
+                Assert.Contains("Master Ebook Editor", about.InfoLabel.Text)
+                Assert.Contains("Version 1.0.0", about.InfoLabel.Text)
+                Assert.Contains("Copyright", about.InfoLabel.Text)
+                about.OKButton.PerformClick()
+                Assert.False(about.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsUsage()
+        Run(Sub(window)
+                window.HelpToolStripMenuItem1.PerformClick()
+                Assert.Contains("Make Default Voice", Application.OpenForms.OfType(Of Help1).Single().HelpTextBox.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UnlockStoresTheUserNameThatCheckforuserReads()
+        Run(Sub(window)
+                window.UnlockToolStripMenuItem.PerformClick()
+                Dim unlock = Application.OpenForms.OfType(Of secure1).Single()
+                unlock.UserTextBox.Text = "reader"
+                unlock.UnlockButton.PerformClick()
+                window.checkforuser()
+                Assert.Equal("reader.txt", window.localregval.Text)
+                Assert.Equal(CheckState.Unchecked, window.paidBox.CheckState)
+            End Sub)
+    End Sub
+
+End Class
