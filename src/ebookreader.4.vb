@@ -310,8 +310,10 @@ Partial Public Class ebookreader
                 ' Find the position of search string in RichTextBox
                 indexOfSearchText = bookTextBox.Find(txtToSearch, searchStart, searchEnd, RichTextBoxFinds.WholeWord)
 
-                ' Determine whether the text was found in RichTextBox
+                ' Determine whether the text was found in RichTextBox, and select it: Mono's Find
+                ' does not select the match itself
                 If indexOfSearchText <> -1 Then
+                    bookTextBox.Select(indexOfSearchText, txtToSearch.Length)
                     ' Return the index to the specified search text. 
                     retVal = indexOfSearchText
                 End If
