@@ -185,8 +185,10 @@ Partial Public Class ebookreader
         Me.PgStrtComboBox.ToolTipText = "Start Page"
         Me.PgeStpComboBox.Name = "PgeStpComboBox"
         Me.PgeStpComboBox.ToolTipText = "Stop Page"
+        Me.StrtChapterComboBox.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20"})
         Me.StrtChapterComboBox.Name = "StrtChapterComboBox"
         Me.StrtChapterComboBox.ToolTipText = "Start Chapter"
+        Me.StpChptrComboBox.Items.AddRange(New Object() {"1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "14", "15", "16", "17", "18", "19", "20"})
         Me.StpChptrComboBox.Name = "StpChptrComboBox"
         Me.StpChptrComboBox.ToolTipText = "Stop Chapter"
         '
