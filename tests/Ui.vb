@@ -12,7 +12,8 @@ Public Module Ui
     Public ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "ebook-tests-" & Process.GetCurrentProcess().Id)
     Private ReadOnly Log As String = Path.Combine(Work, "calls.log")
     Private Const Settings As String = "SOFTWARE\Master Ebook Editor"
-    Private lastAnswered As Form
+    ' Dialogs answered and still open: Mono shows a common dialog's form again with its last answer.
+    Private ReadOnly answered As New HashSet(Of Form)
 
     Sub New()
         Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
@@ -40,13 +41,14 @@ Public Module Ui
         Return If(File.Exists(Log), File.ReadAllText(Log), "")
     End Function
 
-    ' Whether a fake logged the call, given five seconds, as the program does not wait for it.
-    Public Function Called(text As String) As Boolean
+    ' Whether a fake logged the call, as often as given, within five seconds, as the program does
+    ' not wait for what it starts.
+    Public Function Called(text As String, Optional times As Integer = 1) As Boolean
         Dim clock = Stopwatch.StartNew()
-        Do Until Calls().Contains(text) OrElse clock.ElapsedMilliseconds > 5000
+        Do Until Calls().Split({text}, StringSplitOptions.None).Length > times OrElse clock.ElapsedMilliseconds > 5000
             Threading.Thread.Sleep(50)
         Loop
-        Return Calls().Contains(text)
+        Return Calls().Split({text}, StringSplitOptions.None).Length > times
     End Function
 
     ' Opens the main window as the program does, runs the test with it and closes every window.
@@ -92,7 +94,7 @@ Public Module Ui
 
     Private Sub AnswerDialog(sender As Object, e As EventArgs)
         For Each open As Form In Application.OpenForms
-            If open Is lastAnswered OrElse Not open.Visible Then Continue For
+            If answered.Contains(open) OrElse Not open.Visible Then Continue For
             If open.GetType().Name = "MessageBoxForm" Then
                 Shown.Add(Field(open, "msgbox_text"))
                 open.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.No)
@@ -101,7 +103,8 @@ Public Module Ui
             Else
                 Continue For
             End If
-            lastAnswered = open
+            answered.Add(open)
+            AddHandler open.VisibleChanged, Sub() answered.Remove(open)
             Exit For
         Next
     End Sub
@@ -117,7 +120,7 @@ Public Module Ui
         End If
         If TypeOf answer Is Color Then CType(dialog, ColorDialog).Color = answer
         If TypeOf answer Is Font Then CType(dialog, FontDialog).Font = answer
-        open.DialogResult = If(TypeOf answer Is DialogResult, answer, DialogResult.OK)
+        open.DialogResult = If(TypeOf answer Is DialogResult, CType(answer, DialogResult), DialogResult.OK)
     End Sub
 
     Private Function Field(target As Object, name As String) As Object
