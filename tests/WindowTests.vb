@@ -69,4 +69,38 @@ Public Class WindowTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TrialTimerChecksTheKeyAndStopsOnlyWhenPaid()
+        Run(Sub(window)
+                window.txtTime.Text = "4"
+                Raise(window.Timer1, "OnTick", EventArgs.Empty)
+                Assert.Equal("5", window.txtTime.Text)
+                Assert.StartsWith("No program key found!", Shown(2))
+                Assert.StartsWith("Master Ebook Editor will terminate in 10 minutes", Shown(3))
+                Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\Master Ebook Editor\Username", "theuser", "reader")
+                window.txtTime.Text = "4"
+                window.txtTime.Text = "5"
+                Assert.Equal(4, Shown.Count)
+                Assert.Equal(CheckState.Unchecked, window.paidBox.CheckState)
+                window.txtTime.Text = "10"
+                Assert.True(window.Timer1.Enabled)
+                window.paidBox.Checked = True
+                window.txtTime.Text = "11"
+                Assert.False(window.Timer1.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ChoosingAChapterClearsThePages()
+        Run(Sub(window)
+                For Each chapter In {window.StrtChapterComboBox, window.StpChptrComboBox}
+                    window.PgStrtComboBox.SelectedIndex = 4
+                    window.PgeStpComboBox.SelectedIndex = 9
+                    chapter.SelectedIndex = chapter.SelectedIndex + 1
+                    Assert.Equal(-1, window.PgStrtComboBox.SelectedIndex)
+                    Assert.Equal(-1, window.PgeStpComboBox.SelectedIndex)
+                Next
+            End Sub)
+    End Sub
+
 End Class
