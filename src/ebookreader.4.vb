@@ -589,17 +589,25 @@ Partial Public Class ebookreader
 
     Private Sub CntctusMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CntctusMenuItem.Click
 
-        Dim myProcess As Process = New Process()
-        myProcess.StartInfo.FileName = "mailto:support@mail.example"
-        myProcess.Start()
+        opentarget("mailto:support@mail.example")
 
     End Sub
 
     Private Sub BuyNowMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BuyNowMenuItem.Click
 
-        Dim myProcess As Process = New Process()
-        myProcess.StartInfo.FileName = "http://www.software-vendor.example/ClipReader.html"
-        myProcess.Start()
+        opentarget("http://www.software-vendor.example/ClipReader.html")
+
+    End Sub
+
+    ' Opens a web address, mail address or file with the program the system gives it: on Unix
+    ' through xdg-open, the desktop's own opener.
+    Sub opentarget(ByVal target As String)
+
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & target & """")
+        Else
+            Process.Start(target)
+        End If
 
     End Sub
 
@@ -666,9 +674,8 @@ Partial Public Class ebookreader
             Dim fullFileName As String = Fd.FileName
 
             If File.Exists(fullFileName.ToString) Then
-                Dim MP3 As Process
                 ' Opens the file with whatever program is associated with its extension.
-                MP3 = Process.Start(fullFileName.ToString)
+                opentarget(fullFileName.ToString)
 
             End If
 

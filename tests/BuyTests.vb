@@ -4,7 +4,8 @@ Public Class BuyTests
     Public Sub BuyNowOpensTheVendorsPage()
         Run(Sub(window)
                 window.BuyNowMenuItem.PerformClick()
-                Assert.True(Called("ran http://www.software-vendor.example/ClipReader.html"))
+                Assert.True(Called("ran xdg-open http://www.software-vendor.example/ClipReader.html" & vbLf))
+                Assert.True(window.Visible)
             End Sub)
     End Sub
 
@@ -12,7 +13,8 @@ Public Class BuyTests
     Public Sub ContactUsOpensAMail()
         Run(Sub(window)
                 window.CntctusMenuItem.PerformClick()
-                Assert.True(Called("ran mailto:support@mail.example"))
+                Assert.True(Called("ran xdg-open mailto:support@mail.example" & vbLf))
+                Assert.True(window.Visible)
             End Sub)
     End Sub
 
@@ -37,7 +39,7 @@ Public Class BuyTests
                     Answers.Enqueue(DialogResult.Yes)
                     click()
                 Next
-                Assert.True(Called("ran http://www.software-vendor.example/ClipReader.html", locked.Length))
+                Assert.True(Called("ran xdg-open http://www.software-vendor.example/ClipReader.html", locked.Length))
             End Sub)
     End Sub
 

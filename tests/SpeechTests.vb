@@ -71,11 +71,12 @@ Public Class SpeechTests
     <Fact>
     Public Sub PlayMp3OpensTheFile()
         Dim mp3 = Path.Combine(Work, "sound.mp3")
-        Fake(mp3)
+        File.WriteAllText(mp3, "")
         Run(Sub(window)
                 Answers.Enqueue(mp3)
                 window.mp3sowndsMenuItem.PerformClick()
-                Assert.True(Called("ran " & mp3))
+                Assert.True(Called("ran xdg-open " & mp3 & vbLf))
+                Assert.True(window.Visible)
             End Sub)
     End Sub
 

@@ -21,17 +21,13 @@ Public Module Ui
         Fake("espeak-ng", "if [ ""$1"" = --voices ]; then /usr/bin/espeak-ng --voices" & vbLf &
              "for v in Sample_Voice Mike Mary; do echo "" 5 en --/M $v gmw/en""; done; exit; fi" & vbLf &
              "echo ""ran espeak-ng $* $(cat)"" >> " & Log)
-        Fake("mailto:support@mail.example")
-        Fake("http://www.software-vendor.example/ClipReader.html")
+        Fake("xdg-open")
         Environment.SetEnvironmentVariable("PATH", Work & ":" & Environment.GetEnvironmentVariable("PATH"))
     End Sub
 
-    ' An outside program, on PATH or at a full path, that logs how it was started. Mono's
-    ' Process.Start runs a file, mail address or web address itself where a program of that name is
-    ' found; its fallback to xdg-open fails in Debian's Mono 6.8 (mono/mono#19836).
+    ' An outside program, first on PATH, that logs how it was started.
     Public Sub Fake(name As String, Optional script As String = Nothing)
         Dim file As String = Path.Combine(Work, name)
-        Directory.CreateDirectory(Path.GetDirectoryName(file))
         IO.File.WriteAllText(file, "#!/bin/sh" & vbLf & If(script, "echo ""ran " & name & " $*"" >> " & Log) & vbLf)
         Process.Start("chmod", "+x """ & file & """").WaitForExit()
     End Sub

@@ -5,7 +5,7 @@ Public Class WindowTests
         Answers.Enqueue(DialogResult.Yes)
         Run(Sub(window)
                 Assert.StartsWith("This is only a demo", Shown(0))
-                Assert.True(Called("ran http://www.software-vendor.example/ClipReader.html"))
+                Assert.True(Called("ran xdg-open http://www.software-vendor.example/ClipReader.html" & vbLf))
                 Assert.Equal("Please install Windows Media Player to continue", Shown(1))
                 Dim voices = window.VoicesComboBox.Items.Cast(Of String)()
                 Assert.Contains("English (America)", voices)
