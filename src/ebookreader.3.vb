@@ -33,6 +33,8 @@ Partial Public Class ebookreader
     Sub nwfrmlaunch()
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' Emptied first, so the same text read again still changes voicebox and is spoken.
+        voicebox.Text = ""
         readall()
     End Sub
 

@@ -288,9 +288,9 @@ Partial Public Class ebookreader
     End Sub
 
     ''' <summary>
-    ''' Returns the index of the whole-word match, or -1. Once a Find misses, indexOfSearchText
-    ''' stays -1, and every later call returns -1 without searching. Find with searchEnd -1 searches
-    ''' to the end of the text.
+    ''' Returns the index of the whole-word match, or -1. A miss leaves indexOfSearchText at -1,
+    ''' and no search runs until the find box changes. Find with searchEnd -1 searches to the end of
+    ''' the text.
     ''' </summary>
     Function FindMyText(ByVal txtToSearch As String, ByVal searchStart As Integer, ByVal searchEnd As Integer) As Integer
 
@@ -585,6 +585,9 @@ Partial Public Class ebookreader
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
 
+        ' A new search word searches again after a miss.
+        indexOfSearchText = 0
+
     End Sub
 
     Private Sub CntctusMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CntctusMenuItem.Click
@@ -613,6 +616,7 @@ Partial Public Class ebookreader
 
     Private Sub SpeakSelectedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpeakSelectedToolStripMenuItem.Click
 
+        voicebox.Text = ""
         voicebox.Text = bookTextBox.SelectedText
 
     End Sub

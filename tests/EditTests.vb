@@ -13,6 +13,13 @@ Public Class EditTests
                 Assert.Equal(Color.Red, window.bookTextBox.SelectionColor)
                 window.bookTextBox.Select(3, 3)
                 Assert.NotEqual(Color.Red, window.bookTextBox.SelectionColor)
+                ' After a missed word, the next word is still found.
+                window.TextBox1.Text = "zebra"
+                Raise(window.TextBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                window.TextBox1.Text = "sat"
+                Raise(window.TextBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                window.bookTextBox.Select(15, 3)
+                Assert.Equal(Color.Red, window.bookTextBox.SelectionColor)
             End Sub)
     End Sub
 

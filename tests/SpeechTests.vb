@@ -8,10 +8,11 @@ Public Class SpeechTests
                 Assert.Equal(3, window.VoicesComboBox.SelectedIndex)
                 Assert.Contains("-s 175 -v ", Calls())
                 Assert.Contains(" The first book.", Calls())
-                window.VoicesComboBox.SelectedItem = "English (America)"
+                ' Only the chosen voice speaks, though "Persian" is a part of its name.
+                window.VoicesComboBox.SelectedItem = "Persian (Pinglish) - fa-latn"
                 window.bookTextBox.Text = "The second book."
                 window.Button1.PerformClick()
-                Assert.Contains("ran espeak-ng -s 175 -v gmw/en-US The second book.", Calls())
+                Assert.Equal("ran espeak-ng -s 175 -v ira/fa-Latn The second book.", Assert.Single(Calls().Split(vbLf).Where(Function(l) l.Contains("second"))))
             End Sub)
     End Sub
 
@@ -32,15 +33,13 @@ Public Class SpeechTests
     End Sub
 
     <Fact>
-    Public Sub SpeakSelectedSpeaksEachSelectionUnderTheSameLimit()
+    Public Sub SpeakSelectedSpeaksAtEachClickUnderTheSameLimit()
         Run(Sub(window)
                 window.bookTextBox.Text = "alpha beta gamma " & New String("d"c, 501)
                 window.bookTextBox.Select(6, 4)
                 window.SpeakSelectedToolStripMenuItem.PerformClick()
-                window.bookTextBox.Select(11, 5)
                 window.SpeakSelectedToolStripMenuItem.PerformClick()
-                Assert.Contains(" beta" & vbLf, Calls())
-                Assert.Contains(" gamma" & vbLf, Calls())
+                Assert.True(Called(" beta" & vbLf, 2))
                 window.bookTextBox.Select(17, 501)
                 window.SpeakSelectedToolStripMenuItem.PerformClick()
                 Assert.StartsWith("Playback is limited to 500 charachters", Shown.Last)
@@ -51,9 +50,11 @@ Public Class SpeechTests
     <Fact>
     Public Sub SpeedFollowsTheSlider()
         Run(Sub(window)
-                CType(window.Controls("TrackBar1"), TrackBar).Value = 8
                 window.bookTextBox.Text = "Faster"
                 window.Button1.PerformClick()
+                CType(window.Controls("TrackBar1"), TrackBar).Value = 8
+                window.Button1.PerformClick()
+                Assert.Contains("ran espeak-ng -s 175 ", Calls())
                 Assert.Contains("ran espeak-ng -s 243 ", Calls())
             End Sub)
     End Sub

@@ -8,7 +8,7 @@ Public Class WindowTests
                 Assert.True(Called("ran xdg-open http://www.software-vendor.example/ClipReader.html" & vbLf))
                 Assert.Equal("Please install Windows Media Player to continue", Shown(1))
                 Dim voices = window.VoicesComboBox.Items.Cast(Of String)()
-                Assert.Contains("English (America)", voices)
+                Assert.Contains("English (America) - en-us", voices)
                 Assert.DoesNotContain(voices, Function(v) v.Contains("Sample") Or v.Contains("Mike") Or v.Contains("Mary"))
                 Assert.Equal(-1, window.VoicesComboBox.SelectedIndex)
                 Assert.Equal(2000, window.PgStrtComboBox.Items.Count)

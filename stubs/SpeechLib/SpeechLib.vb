@@ -8,14 +8,15 @@ Public Class SpVoice
     Public Property Rate As Integer
 
     ' Lists espeak-ng's installed voices, one token a line of "espeak-ng --voices":
-    ' Pty Language Age/Gender VoiceName File [Other Languages].
+    ' Pty Language Age/Gender VoiceName File [Other Languages]. As in SAPI, a description names the
+    ' voice and its language ("VoiceName - Language"), so none stands inside another.
     Public Function GetVoices(RequiredAttributes As String, OptionalAttributes As String) As List(Of SpObjectToken)
         Dim voices As New List(Of SpObjectToken)
         Dim lines() As String = Espeak("--voices", "").Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
         For Each line As String In lines.Skip(1)
             Dim fields() As String = line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
             If fields.Length >= 5 Then
-                voices.Add(New SpObjectToken(fields(3).Replace("_", " "), fields(4)))
+                voices.Add(New SpObjectToken(fields(3).Replace("_", " ") & " - " & fields(1), fields(4)))
             End If
         Next
         Return voices
