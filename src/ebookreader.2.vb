@@ -15,10 +15,10 @@ Partial Public Class ebookreader
             If VoicesComboBox.Items.Count = 0 Then
                 lodevoices()
             End If
-            ' Index 3 is the fourth voice, so it is picked only when at least four voices are
-            ' listed.
-            If VoicesComboBox.SelectedIndex = -1 And VoicesComboBox.Items.Count > 3 Then
-                VoicesComboBox.SelectedIndex = 3
+            ' Index 3 is the fourth voice; with three or fewer voices listed, the last one is
+            ' picked.
+            If VoicesComboBox.SelectedIndex = -1 And VoicesComboBox.Items.Count > 0 Then
+                VoicesComboBox.SelectedIndex = Math.Min(3, VoicesComboBox.Items.Count - 1)
             End If
             If spekeslctdCheckBox.CheckState = CheckState.Checked Then
             Else
@@ -43,8 +43,9 @@ Partial Public Class ebookreader
             Dim MySpeech As SpeechLib.SpVoice = CreateObject("SAPI.SpVoice")
             For Each voiVoice As SpeechLib.SpObjectToken In MySpeech.GetVoices("", "")
                 Dim voiceString As String = voiVoice.GetDescription(0).ToString
-                Dim voiceStringTwo As String = VoicesComboBox.SelectedItem.ToString
-                Dim voicingone = VoicesComboBox.SelectedItem.ToString.Contains(voiceString)
+                ' With no voice listed there is no selected item, and no voice speaks.
+                Dim voiceStringTwo As String = Convert.ToString(VoicesComboBox.SelectedItem)
+                Dim voicingone = Convert.ToString(VoicesComboBox.SelectedItem).Contains(voiceString)
                 If voicingone.ToString = True Then
                     MySpeech.Voice = voiVoice
 
@@ -97,9 +98,12 @@ Partial Public Class ebookreader
 
         Else
             ' The stored Selection is an index into VoicesComboBox as lodevoices fills it, so a
-            ' change in filtering or voice order moves the saved choice. It defaults to 0.
+            ' change in filtering or voice order moves the saved choice, and an index past the
+            ' list, as after a voice was removed, chooses none. It defaults to 0.
             Dim voicendx As String = regKey.GetValue("Selection", 0).ToString
-            VoicesComboBox.SelectedIndex = voicendx
+            If voicendx < VoicesComboBox.Items.Count Then
+                VoicesComboBox.SelectedIndex = voicendx
+            End If
             regKey.Close()
         End If
     End Sub

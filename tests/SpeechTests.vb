@@ -13,6 +13,11 @@ Public Class SpeechTests
                 window.bookTextBox.Text = "The second book."
                 window.Button1.PerformClick()
                 Assert.Equal("ran espeak-ng -s 175 -v ira/fa-Latn The second book.", Assert.Single(Calls().Split(vbLf).Where(Function(l) l.Contains("second"))))
+                ' With only two voices listed, the last one speaks.
+                Environment.SetEnvironmentVariable("VOICES", "3")
+                window.VoicesComboBox.Items.Clear()
+                window.Button1.PerformClick()
+                Assert.Contains("-v sem/am The second book.", Calls())
             End Sub)
     End Sub
 

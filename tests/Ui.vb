@@ -18,7 +18,8 @@ Public Module Ui
     Sub New()
         Application.SetUnhandledExceptionMode(UnhandledExceptionMode.ThrowException)
         Directory.CreateDirectory(Work)
-        Fake("espeak-ng", "if [ ""$1"" = --voices ]; then /usr/bin/espeak-ng --voices" & vbLf &
+        ' VOICES, where a test sets it, keeps that many lines of espeak-ng's own list.
+        Fake("espeak-ng", "if [ ""$1"" = --voices ]; then /usr/bin/espeak-ng --voices | head -n ${VOICES:--0}" & vbLf &
              "for v in Sample_Voice Mike Mary; do echo "" 5 en --/M $v gmw/en""; done; exit; fi" & vbLf &
              "echo ""ran espeak-ng $* $(cat)"" >> " & Log)
         Fake("xdg-open")
@@ -57,6 +58,7 @@ Public Module Ui
             If key IsNot Nothing Then kept.AddRange(key.GetValueNames().Select(Function(v) New Object() {key.Name, v, key.GetValue(v)}))
         Next
         Registry.CurrentUser.DeleteSubKeyTree(Settings, False)
+        Environment.SetEnvironmentVariable("VOICES", Nothing)
         Shown.Clear()
         File.Delete(Log)
         Dim thread As New Threading.Thread(

@@ -32,6 +32,12 @@ Public Class WindowTests
                 Dim again As New ebookreader()
                 again.Show()
                 Assert.Equal(7, again.VoicesComboBox.SelectedIndex)
+                ' Once the saved voice is gone from a shorter list, the program still starts.
+                Environment.SetEnvironmentVariable("VOICES", "3")
+                Dim fewer As New ebookreader()
+                fewer.Show()
+                Assert.True(fewer.Visible)
+                Assert.Equal(-1, fewer.VoicesComboBox.SelectedIndex)
             End Sub)
     End Sub
 
