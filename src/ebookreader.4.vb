@@ -270,17 +270,16 @@ Partial Public Class ebookreader
             End If
 
 
-            ' A blank box leaves startpos at 0, so this block still runs and selects from the top
-            ' of the text.
+            ' A blank box leaves startpos at 0, so this block still runs and puts the caret at the
+            ' top of the text.
             If startpos >= 0 Then
                 ' Find has just selected the match, so red goes only on the matched word. The
-                ' Select below then widens the selection from the match, using the full text
-                ' length as the length.
+                ' Select below selects the match again, the search word's length long.
                 bookTextBox.SelectionColor = Color.Red
-                searchEnd = bookTextBox.Text.Length
+                searchEnd = TextBox1.Text.Trim.Length
                 bookTextBox.Select(startpos, searchEnd)
                 bookTextBox.ScrollToCaret()
-                ' Example: a match at 40 in a 100-character text stores 140.
+                ' Example: a match of "cat" at 40 stores 43.
                 start = startpos + searchEnd
             End If
         End If

@@ -9,6 +9,7 @@ Public Class EditTests
                 window.TextBox1.Text = "cat"
                 Raise(window.TextBox1, "OnKeyDown", New KeyEventArgs(Keys.Enter))
                 Assert.Equal(11, window.bookTextBox.SelectionStart)
+                Assert.Equal(3, window.bookTextBox.SelectionLength)
                 window.bookTextBox.Select(11, 3)
                 Assert.Equal(Color.Red, window.bookTextBox.SelectionColor)
                 window.bookTextBox.Select(3, 3)
