@@ -252,7 +252,7 @@ Partial Public Class ebookreader
     Private Sub SveTxtasMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SveTxtasMenuItem.Click
         Dim filpath As String
         Dim filnam As String
-        If (booklocTextBox.Text = "") Then  'Blank text area
+        If (bookTextBox.Text = "") Then  'Blank text area
             MsgBox("Text area is empty!", MsgBoxStyle.Exclamation)
             Exit Sub
         End If

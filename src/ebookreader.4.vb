@@ -507,9 +507,8 @@ Partial Public Class ebookreader
 
     Private Sub SvRtfMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SvRtfMenuItem.Click
 
-        ' The empty check reads booklocTextBox, not the editor, so saving depends on that box
-        ' having text.
-        If booklocTextBox.Text = "" Then
+        ' An empty editor has nothing to save.
+        If bookTextBox.Text = "" Then
 
             MsgBox("Text area is empty!", MsgBoxStyle.Exclamation)
 

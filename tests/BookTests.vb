@@ -40,14 +40,16 @@ Public Class BookTests
     End Sub
 
     <Fact>
-    Public Sub SaveTextAsWritesPlainTextAndNeedsABook()
+    Public Sub SaveTextAsWritesPlainTextAndNeedsText()
         Dim saved = Path.Combine(Work, "saved.txt")
         File.Delete(saved)
         Run(Sub(window)
-                window.bookTextBox.Text = "saved words"
+                window.booklocTextBox.Text = txt
                 window.SveTxtasMenuItem.PerformClick()
                 Assert.Equal("Text area is empty!", Shown.Last)
-                window.booklocTextBox.Text = txt
+                ' Typed text is saved without a book.
+                window.booklocTextBox.Text = ""
+                window.bookTextBox.Text = "saved words"
                 Answers.Enqueue(saved)
                 window.SveTxtasMenuItem.PerformClick()
                 Assert.Equal("saved words", File.ReadAllText(saved).TrimEnd())
@@ -55,17 +57,18 @@ Public Class BookTests
     End Sub
 
     <Fact>
-    Public Sub SaveRichTextAsKeepsFontsAndColoursAndNeedsABook()
+    Public Sub SaveRichTextAsKeepsFontsAndColoursAndNeedsText()
         Dim saved = Path.Combine(Work, "saved.rtf")
         File.Delete(saved)
         Run(Sub(window)
+                window.booklocTextBox.Text = rtf
+                window.SvRtfMenuItem.PerformClick()
+                Assert.Equal("Text area is empty!", Shown.Last)
+                window.booklocTextBox.Text = ""
                 window.bookTextBox.Text = "red words"
                 window.bookTextBox.Select(0, 3)
                 window.bookTextBox.SelectionColor = Color.Red
                 window.bookTextBox.SelectionFont = New Font(window.bookTextBox.Font, FontStyle.Bold)
-                window.SvRtfMenuItem.PerformClick()
-                Assert.Equal("Text area is empty!", Shown.Last)
-                window.booklocTextBox.Text = rtf
                 Answers.Enqueue(saved)
                 window.SvRtfMenuItem.PerformClick()
                 window.bookTextBox.Clear()
