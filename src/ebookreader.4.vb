@@ -364,6 +364,7 @@ Partial Public Class ebookreader
             Fd.FileName = ""
             Fd.InitialDirectory = "C:\Program Files\Master Ebook Editor\Files"
             Dim sFileName As String = ""
+            Dim foxitpid As Integer = 0
 
             Try
 
@@ -381,9 +382,9 @@ Partial Public Class ebookreader
                     sArguments = "C:\Program Files\Foxit Software\Foxit Reader\Foxit Reader.exe " & fullFileName.ToString
 
                     ' The file path is wrapped in quotes so spaces in it survive. Shell returns at
-                    ' once without waiting for the reader to load, which is why the fixed sleeps
-                    ' follow.
-                    Shell("C:\Program Files\Foxit Software\Foxit Reader\Foxit Reader.exe " & """" & sFileName & """", AppWinStyle.MaximizedFocus)
+                    ' once with the reader's process id, without waiting for the reader to load,
+                    ' which is why the fixed sleeps follow.
+                    foxitpid = Shell("C:\Program Files\Foxit Software\Foxit Reader\Foxit Reader.exe " & """" & sFileName & """", AppWinStyle.MaximizedFocus)
 
                 End If
 
@@ -429,15 +430,19 @@ Partial Public Class ebookreader
                 SendKeys.Send("(C)")
 
                 Thread.Sleep(1500)
-                ' Ctrl+C puts the reader's current selection on the clipboard. The long wait after
-                ' it gives the copy time to finish before the clipboard is read.
+                ' Ctrl+C puts the reader's current selection on the clipboard, emptied first so
+                ' that older text is not taken for it. The long wait after it gives the copy time
+                ' to finish before the clipboard is read.
+                Clipboard.Clear()
                 SendKeys.Send("(^C)")
 
                 Thread.Sleep(25000)
 
-                ' This replaces all editor text, with its formatting, by the clipboard text. If
-                ' the clipboard holds no text, the editor ends up empty.
-                bookTextBox.Text = Clipboard.GetText
+                ' This replaces all editor text, with its formatting, by the copied text. If
+                ' nothing was copied, the editor keeps its text.
+                If Clipboard.ContainsText Then
+                    bookTextBox.Text = Clipboard.GetText
+                End If
 
                 Me.WindowState = FormWindowState.Maximized
 
@@ -447,12 +452,12 @@ Partial Public Class ebookreader
 
             End Try
 
-            ' Runs after success and after a caught exception. It ends every process with this
-            ' name, including instances not started here. Cancelling the dialog exits at the Exit
-            ' Sub above, so this loop is skipped.
+            ' Runs after success and after a caught exception. It ends only the reader started
+            ' here, not other instances of it. Cancelling the dialog exits at the Exit Sub above,
+            ' so this loop is skipped.
             For Each pList In System.Diagnostics.Process.GetProcesses
 
-                If pList.ProcessName.ToString = "Foxit Reader".ToString Then
+                If pList.ProcessName.ToString = "Foxit Reader".ToString And pList.Id = foxitpid Then
 
                     pList.Kill()
 

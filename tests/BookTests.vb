@@ -107,11 +107,37 @@ Public Class BookTests
     End Sub
 
     <Fact>
-    Public Sub ImportPdfNeedsFoxitReader()
-        Run(Sub(window)
-                window.ImprtPDFMenuItem.PerformClick()
-                Assert.Equal("Foxit Reader must be installed at:" & vbCr & "C:\Program Files\Foxit Software\Foxit Reader\Foxit Reader.exe", Shown.Last)
-            End Sub)
+    Public Sub ImportPdfNeedsFoxitReaderAndKeepsTheTextAndOtherReaders()
+        Dim reader = "C:\Program Files\Foxit Software\Foxit Reader\Foxit Reader.exe"
+        Dim pdf = Path.Combine(Work, "book.pdf")
+        File.WriteAllText(pdf, "%PDF-1.4")
+        Dim before = Environment.CurrentDirectory
+        Environment.CurrentDirectory = Work
+        Try
+            Run(Sub(window)
+                    window.ImprtPDFMenuItem.PerformClick()
+                    Assert.Equal("Foxit Reader must be installed at:" & vbCr & reader, Shown.Last)
+                    ' Mono checks the reader's path as one file name and starts it through folders.
+                    ' This reader copies nothing, while another of the user's runs.
+                    Directory.CreateDirectory(Path.GetDirectoryName(Path.Combine(Work, reader.Replace("\", "/"))))
+                    Fake(reader.Replace("\", "/"))
+                    Process.Start("cp", """" & reader.Replace("\", "/") & """ """ & reader & """").WaitForExit()
+                    File.Copy("/bin/sleep", Path.Combine(Work, "Foxit Reader"), True)
+                    Fake("users-reader", """$(dirname ""$0"")/Foxit Reader"" 100 >/dev/null 2>&1 &")
+                    Process.Start(Path.Combine(Work, "users-reader")).WaitForExit()
+                    Clipboard.SetText("older text")
+                    window.bookTextBox.Text = "my own work"
+                    Answers.Enqueue(DialogResult.OK)
+                    Answers.Enqueue(pdf)
+                    window.ImprtPDFMenuItem.PerformClick()
+                    Assert.Contains(pdf, Calls())
+                    Assert.Equal("my own work", window.bookTextBox.Text)
+                    ' A killed reader would be left as a zombie, "Z" in its stat.
+                    Assert.Contains(Process.GetProcessesByName("Foxit Reader"), Function(p) Not File.ReadAllText("/proc/" & p.Id & "/stat").Contains(") Z "))
+                End Sub)
+        Finally
+            Environment.CurrentDirectory = before
+        End Try
     End Sub
 
     <Fact>
