@@ -647,6 +647,8 @@ jump0001:
                 New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Underline)
                 Exit Sub
             End If
+            ' Styles not listed above, such as "Underline, Strikeout", switch bold alone.
+            bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, bookTextBox.SelectionFont.Style Xor FontStyle.Bold)
             Application.DoEvents()
         End If
     End Sub
@@ -711,6 +713,8 @@ jump0001:
                 New Font(bookTextBox.SelectionFont, FontStyle.Italic Or FontStyle.Underline)
                 Exit Sub
             End If
+            ' Styles not listed above, such as "Underline, Strikeout", switch italic alone.
+            bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, bookTextBox.SelectionFont.Style Xor FontStyle.Italic)
             Application.DoEvents()
         End If
     End Sub

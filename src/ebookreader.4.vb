@@ -18,7 +18,8 @@ Partial Public Class ebookreader
     ''' <summary>
     ''' Toggles underline by matching the exact text of FontStyle.ToString(), which lists flags in
     ''' the order Bold, Italic, Underline, Strikeout. Example: "Bold, Italic" becomes
-    ''' Bold|Italic|Underline, and "Bold, Underline" becomes Bold.
+    ''' Bold|Italic|Underline, and "Bold, Underline" becomes Bold. Styles not listed switch
+    ''' underline alone.
     ''' </summary>
     Private Sub UdrlineLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UdrlineLabel.Click
         ' SelectionFont is Nothing when the selection mixes fonts, and then nothing changes.
@@ -49,16 +50,16 @@ Partial Public Class ebookreader
             ElseIf bookTextBox.SelectionFont.Style.ToString() = "Underline".ToString() Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
             Else
-                ' Styles not listed above, such as "Underline, Strikeout" or all four flags, fall
-                ' through here, and the selection keeps its font.
+                ' Styles not listed above, such as "Underline, Strikeout" or all four flags, keep
+                ' the rest of their style.
+                bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, bookTextBox.SelectionFont.Style Xor FontStyle.Underline)
                 Application.DoEvents()
             End If
         End If
     End Sub
 
     ''' <summary>
-    ''' Every listed style becomes Regular. Unlisted combinations, such as "Underline, Strikeout",
-    ''' keep their font.
+    ''' Every style becomes Regular, listed or not, such as "Underline, Strikeout".
     ''' </summary>
     Private Sub planeLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles planeLabel.Click
         If bookTextBox.SelectionFont IsNot Nothing Then
@@ -90,6 +91,7 @@ Partial Public Class ebookreader
             ElseIf bookTextBox.SelectionFont.Style.ToString() = "Underline".ToString() Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
             Else
+                bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
                 Application.DoEvents()
 
             End If
@@ -572,6 +574,8 @@ Partial Public Class ebookreader
                     System.IO.File.Copy(sourcePath, Path.Combine(destDirectory, Path.GetFileName(sourcePath)), True)
                 Next
 
+                MsgBox("Files imported sucessfully!", MsgBoxStyle.Exclamation)
+
             End If
 
         Catch ex As Exception
@@ -580,9 +584,6 @@ Partial Public Class ebookreader
             Err.Clear()
 
         End Try
-
-        ' This message appears after a cancelled dialog and after a caught error as well.
-        MsgBox("Files imported sucessfully!", MsgBoxStyle.Exclamation)
 
     End Sub
 

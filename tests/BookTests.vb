@@ -93,7 +93,7 @@ Public Class BookTests
             Run(Sub(window)
                     Answers.Enqueue(books)
                     window.ImprtEbksMenuItem.PerformClick()
-                    Assert.Equal({"An error has occured.", "Files imported sucessfully!"}, Shown.Skip(2))
+                    Assert.Equal({"An error has occured."}, Shown.Skip(2))
                     Directory.CreateDirectory(files)
                     Answers.Enqueue(books)
                     window.ImprtEbksMenuItem.PerformClick()
