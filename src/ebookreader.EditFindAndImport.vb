@@ -668,7 +668,7 @@ Partial Public Class ebookreader
 
     End Sub
 
-    Private Sub Mp3vwMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mp3sowndsMenuItem.Click
+    Private Sub mp3sowndsMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mp3sowndsMenuItem.Click
 
         Dim Fd As New OpenFileDialog()
 

@@ -11,7 +11,7 @@ Partial Public Class ebookreader
 
 
         Else
-            ' The voice list may still be empty if text arrives before Form1_Load has filled it.
+            ' The voice list may still be empty if text arrives before ebookreader_Load has filled it.
             If VoicesComboBox.Items.Count = 0 Then
                 lodevoices()
             End If
@@ -68,7 +68,7 @@ Partial Public Class ebookreader
         InitializeComponent()
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ebookreader_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim buynow As String = "This is only a demo of the actual program and" + Chr(13) + "the main program features are disabled. Would you" + Chr(13) + "like to buy the full version instantly online now?"
         Dim msg As String = "Buy online Now?"
         Dim style As MsgBoxStyle = MsgBoxStyle.YesNo
