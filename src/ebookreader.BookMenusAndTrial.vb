@@ -57,7 +57,6 @@ Partial Public Class ebookreader
     End Sub
 
     Private Sub BrwseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim filnam As String
         Dim openFD As New OpenFileDialog()
         With openFD
             .Title = "Please Select Saved Text File"
@@ -67,8 +66,7 @@ Partial Public Class ebookreader
         End With
 
         If openFD.ShowDialog() = DialogResult.OK Then
-            filnam = openFD.FileName
-            booklocTextBox.Text = filnam.ToString
+            booklocTextBox.Text = openFD.FileName
         End If
 
     End Sub
@@ -250,8 +248,6 @@ Partial Public Class ebookreader
     End Sub
 
     Private Sub SveTxtasMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SveTxtasMenuItem.Click
-        Dim filpath As String
-        Dim filnam As String
         If (bookTextBox.Text = "") Then  'Blank text area
             MsgBox("Text area is empty!", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -265,8 +261,6 @@ Partial Public Class ebookreader
                 .Title = "Text File Destination Folder"
                 ' Retrieve the selected file directory.
                 If saveFD.ShowDialog() = DialogResult.OK Then
-                    filpath = Path.GetDirectoryName(saveFD.FileName)
-                    filnam = Path.GetFileName(saveFD.FileName)
                     bookTextBox.SaveFile(saveFD.FileName, _
                           RichTextBoxStreamType.PlainText)
                 End If
@@ -581,68 +575,66 @@ jump0001:
     End Sub
 
     Private Sub BoldLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoldLabel.Click
-        Dim selectedTxt As Font
         If Not bookTextBox.SelectionFont Is Nothing Then
-            selectedTxt = bookTextBox.SelectionFont
             If bookTextBox.SelectionFont.Style.ToString = _
-                "Bold".ToString Then
+                "Bold" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Italic".ToString Then
+                "Bold, Italic" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Italic)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Italic, Underline".ToString Then
+                "Bold, Italic, Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Italic Or FontStyle.Underline)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Italic, Strikeout".ToString Then
+                "Bold, Italic, Strikeout" Then
                 bookTextBox.SelectionFont = _
                   New Font(bookTextBox.SelectionFont, FontStyle.Italic Or FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Strikeout".ToString Then
+                "Bold, Strikeout" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Underline".ToString Then
+                "Bold, Underline" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Underline)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Underline, Strikeout".ToString Then
+                "Bold, Underline, Strikeout" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Underline Or FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Italic".ToString Then
+                "Italic" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Italic, Strikeout".ToString Then
+                "Italic, Strikeout" Then
                 bookTextBox.SelectionFont = _
                   New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Italic, Underline".ToString Then
+                "Italic, Underline" Then
                 bookTextBox.SelectionFont = _
                   New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Regular".ToString Then
+                "Regular" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Bold)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Strikeout".ToString Then
+                "Strikeout" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Underline".ToString Then
+                "Underline" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Underline)
                 Exit Sub
@@ -654,61 +646,59 @@ jump0001:
     End Sub
 
     Private Sub ItlicLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItlicLabel.Click
-        Dim selectedTxt As Font
         If Not bookTextBox.SelectionFont Is Nothing Then
-            selectedTxt = bookTextBox.SelectionFont
             If bookTextBox.SelectionFont.Style.ToString = _
-                "Bold".ToString Then
+                "Bold" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Italic".ToString Then
+                "Bold, Italic" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Bold)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-              "Bold, Italic, Strikeout".ToString Then
+              "Bold, Italic, Strikeout" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Italic, Underline".ToString Then
+                "Bold, Italic, Underline" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Underline)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Bold, Underline".ToString Then
+                "Bold, Underline" Then
                 bookTextBox.SelectionFont = _
                   New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Italic".ToString Then
+                "Italic" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Regular)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Italic, Strikeout".ToString Then
+                "Italic, Strikeout" Then
                 bookTextBox.SelectionFont = _
                   New Font(bookTextBox.SelectionFont, FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Italic, Underline".ToString Then
+                "Italic, Underline" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Underline)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Regular".ToString Then
+                "Regular" Then
                 bookTextBox.SelectionFont = _
                  New Font(bookTextBox.SelectionFont, FontStyle.Italic)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Strikeout".ToString Then
+                "Strikeout" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Italic Or FontStyle.Strikeout)
                 Exit Sub
             ElseIf bookTextBox.SelectionFont.Style.ToString = _
-                "Underline".ToString Then
+                "Underline" Then
                 bookTextBox.SelectionFont = _
                 New Font(bookTextBox.SelectionFont, FontStyle.Italic Or FontStyle.Underline)
                 Exit Sub

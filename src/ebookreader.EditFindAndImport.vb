@@ -24,30 +24,29 @@ Partial Public Class ebookreader
     Private Sub UdrlineLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UdrlineLabel.Click
         ' SelectionFont is Nothing when the selection mixes fonts, and then nothing changes.
         If bookTextBox.SelectionFont IsNot Nothing Then
-            Dim font As Font = bookTextBox.SelectionFont
-            If bookTextBox.SelectionFont.Style.ToString() = "Bold".ToString() Then
+            If bookTextBox.SelectionFont.Style.ToString() = "Bold" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Underline)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Underline Or FontStyle.Strikeout)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline Or FontStyle.Strikeout)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Bold Or FontStyle.Italic)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Bold)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Italic Or FontStyle.Underline)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Italic Or FontStyle.Underline Or FontStyle.Strikeout)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Italic)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Regular".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Regular" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Underline)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Underline Or FontStyle.Strikeout)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
             Else
                 ' Styles not listed above, such as "Underline, Strikeout" or all four flags, keep
@@ -63,32 +62,31 @@ Partial Public Class ebookreader
     ''' </summary>
     Private Sub planeLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles planeLabel.Click
         If bookTextBox.SelectionFont IsNot Nothing Then
-            Dim font As Font = bookTextBox.SelectionFont
-            If bookTextBox.SelectionFont.Style.ToString() = "Bold".ToString() Then
+            If bookTextBox.SelectionFont.Style.ToString() = "Bold" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Italic, Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Underline, Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Bold, Underline, Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Italic, Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Regular".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Regular" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Strikeout".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Strikeout" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
-            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Underline".ToString() Then
+            ElseIf bookTextBox.SelectionFont.Style.ToString() = "Underline" Then
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
             Else
                 bookTextBox.SelectionFont = New Font(bookTextBox.SelectionFont, FontStyle.Regular)
@@ -329,7 +327,7 @@ Partial Public Class ebookreader
     Private Sub TextBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox1.MouseDown
 
         ' The placeholder is cleared only when the text matches it exactly, including case.
-        If TextBox1.Text.ToString = "Find Word...".ToString Then
+        If TextBox1.Text.ToString = "Find Word..." Then
 
             TextBox1.Text = ""
 
@@ -373,15 +371,11 @@ Partial Public Class ebookreader
                 If Fd.ShowDialog() = DialogResult.OK Then
 
                     Dim folderPath As String = Path.GetDirectoryName(Fd.FileName)
-                    Dim fullFileName As String = Path.GetFileName(Fd.FileName)
                     ' ChDir changes the process-wide current directory, which affects later
                     ' relative paths anywhere in the program.
                     ChDir(folderPath.ToString)
 
                     sFileName = Fd.FileName.ToString
-
-                    Dim sArguments As String
-                    sArguments = "C:\Program Files\Foxit Software\Foxit Reader\Foxit Reader.exe " & fullFileName.ToString
 
                     ' The file path is wrapped in quotes so spaces in it survive. Shell returns at
                     ' once with the reader's process id, without waiting for the reader to load,
@@ -459,7 +453,7 @@ Partial Public Class ebookreader
             ' so this loop is skipped.
             For Each pList In System.Diagnostics.Process.GetProcesses
 
-                If pList.ProcessName.ToString = "Foxit Reader".ToString And pList.Id = foxitpid Then
+                If pList.ProcessName.ToString = "Foxit Reader" And pList.Id = foxitpid Then
 
                     pList.Kill()
 
@@ -483,7 +477,6 @@ Partial Public Class ebookreader
         Fd.Filter = "PDF files(*.pdf)|*.pdf"
         Fd.FileName = ""
         Fd.InitialDirectory = "C:\Program Files\Master Ebook Editor\Files"
-        Dim sFileName As String = ""
 
         Try
 
@@ -530,9 +523,6 @@ Partial Public Class ebookreader
                 sfd.Title = "Rich Text File Destination Folder"
 
                 If sfd.ShowDialog = Windows.Forms.DialogResult.OK Then
-
-                    Dim folderPath As String = Path.GetDirectoryName(sfd.FileName)
-                    Dim fullFileName As String = Path.GetFileName(sfd.FileName)
 
                     ' RichText keeps the fonts and colours set in the editor.
                     bookTextBox.SaveFile(sfd.FileName, RichTextBoxStreamType.RichText)
@@ -712,7 +702,7 @@ Partial Public Class ebookreader
                 ' switch.
                 Dim sCommand As String = """" & fullFileName.ToString & """"
 
-                Dim MP3 As Process = Process.Start(sloc, sCommand + " /fullscreen")
+                Process.Start(sloc, sCommand + " /fullscreen")
 
 
             End If
@@ -739,7 +729,7 @@ Partial Public Class ebookreader
 
         ' Expects an item to be selected. SelectedItem is Nothing otherwise, and the ToString call
         ' throws.
-        If VoicesComboBox.SelectedItem.ToString.Contains("Japanese".ToString) Then
+        If VoicesComboBox.SelectedItem.ToString.Contains("Japanese") Then
             MsgBox("found")
         Else
 

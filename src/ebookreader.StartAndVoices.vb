@@ -39,20 +39,16 @@ Partial Public Class ebookreader
                 End If
 
             End If
-            Dim MyClsId As New Guid("96749377-3391-11D2-9EE3-00C04F797396")
             Dim MySpeech As SpeechLib.SpVoice = CreateObject("SAPI.SpVoice")
             For Each voiVoice As SpeechLib.SpObjectToken In MySpeech.GetVoices("", "")
                 Dim voiceString As String = voiVoice.GetDescription(0).ToString
                 ' With no voice listed there is no selected item, and no voice speaks.
-                Dim voiceStringTwo As String = Convert.ToString(VoicesComboBox.SelectedItem)
-                Dim voicingone = Convert.ToString(VoicesComboBox.SelectedItem).Contains(voiceString)
-                If voicingone.ToString = True Then
+                If Convert.ToString(VoicesComboBox.SelectedItem).Contains(voiceString) Then
                     MySpeech.Voice = voiVoice
 
                     ' This maps the slider onto the SAPI rate around a centre of 5, e.g. 5 gives
                     ' rate 0, the normal speed, and 8 gives 3.
-                    Dim twkndx1 As Integer = TrackBar1.Value - 5
-                    MySpeech.Rate = twkndx1
+                    MySpeech.Rate = TrackBar1.Value - 5
                     ' Without the async flag, Speak blocks until playback ends, and the purge flag
                     ' drops any speech still queued.
                     MySpeech.Speak(voicebox.Text.ToString, SpeechLib.SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak)
@@ -150,13 +146,12 @@ Partial Public Class ebookreader
     End Sub
 
     Sub lodevoices()
-        Dim MyClsId As New Guid("96749377-3391-11D2-9EE3-00C04F797396")
         Dim MySpeech As SpeechLib.SpVoice = CreateObject("SAPI.SpVoice")
         For Each voiVoice As SpeechLib.SpObjectToken In MySpeech.GetVoices("", "")
             ' Voices whose description contains Sample, Mike or Mary are left out of the list.
-            If voiVoice.GetDescription(0).ToString.Contains("Sample".ToString) Then
-            ElseIf voiVoice.GetDescription(0).ToString.Contains("Mike".ToString) Then
-            ElseIf voiVoice.GetDescription(0).ToString.Contains("Mary".ToString) Then
+            If voiVoice.GetDescription(0).ToString.Contains("Sample") Then
+            ElseIf voiVoice.GetDescription(0).ToString.Contains("Mike") Then
+            ElseIf voiVoice.GetDescription(0).ToString.Contains("Mary") Then
             Else
                 VoicesComboBox.Items.Add(voiVoice.GetDescription(0).ToString)
             End If
@@ -171,8 +166,7 @@ Partial Public Class ebookreader
         loadfiledialog.FileName = ""
         loadfiledialog.InitialDirectory = "C:\Program Files\Master Ebook Editor\Files"
         If loadfiledialog.ShowDialog() = DialogResult.OK Then
-            Dim filepath As String = loadfiledialog.FileName
-            booklocTextBox.Text = filepath.ToString
+            booklocTextBox.Text = loadfiledialog.FileName
         End If
         ' The load runs even when the dialog is cancelled, using the path already in
         ' booklocTextBox.
