@@ -774,8 +774,7 @@ Partial Public Class ebookreader
             mes = MsgBox(promptcpy, MsgBoxStyle.YesNo, "Use current voice?")
 
 
-            ' 6 is MsgBoxResult.Yes.
-            If mes = 6 Then
+            If mes = MsgBoxResult.Yes Then
 
                 savVoic()
 
